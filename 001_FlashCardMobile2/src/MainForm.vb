@@ -335,7 +335,7 @@ Public Class MainForm
         Close()
     End Sub
 
-    Private Sub BoxSplitter_Resize(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BoxSplitter.Resize
+    Private Sub BoxSplitter_Resize(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BoxSplitter.Resize, BoxSplitter.SplitterMoved
         ' BoxRatio is in thousandths of the panel height; for example, a 100 pixel QBox in a
         ' 200 pixel panel gives 500. BoxPanel must have a nonzero height, or the rounded
         ' result cannot fit in an Integer.
@@ -385,10 +385,11 @@ Public Class MainForm
 
     ''' <summary>
     ''' Forward and Back also act when they merely receive focus, so tabbing onto them grades or
-    ''' moves just like a click.
+    ''' moves just like a click. Focus that comes with a mouse click is left to the Click handler,
+    ''' so one click acts once.
     ''' </summary>
     Private Sub FwdBtn_GotFocus(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles FwdBtn.GotFocus
-        Call FwdBtn_Action()
+        If Control.MouseButtons = MouseButtons.None Then Call FwdBtn_Action()
     End Sub
 
 
@@ -423,7 +424,7 @@ Public Class MainForm
     End Sub
 
     Private Sub BackBtn_GotFocus(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BackBtn.GotFocus
-        Call BackBtn_Action()
+        If Control.MouseButtons = MouseButtons.None Then Call BackBtn_Action()
     End Sub
 
     Private Sub BackBtn_Action()

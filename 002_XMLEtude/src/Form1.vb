@@ -16,7 +16,7 @@ Public Class Form1
     End Class
 
     ''' <summary>
-    ''' Starts with one slot, which ShinkiSakusei fills on load. CardShow reads
+    ''' Starts with one slot; ShinkiSakusei makes it one blank card on load and on 新規作成. CardShow reads
     ''' QCardArray(CurrentNo) without a length check, so code here must not leave the array empty.
     ''' </summary>
     Public QCardArray(0) As QCard
@@ -34,6 +34,7 @@ Public Class Form1
 
     Private Sub ShinkiSakusei()
 
+        ReDim QCardArray(0)
         QCardArray(0) = New QCard
         QCardArray(0).Qstr = ""
         QCardArray(0).Astr = ""
