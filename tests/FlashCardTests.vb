@@ -262,22 +262,17 @@ Public Class FlashCardTests
     <Fact>
     Public Sub F8_Settings_ApplyOnSaveAndNotOnCancel()
         Dim f As MainForm = Study(Card("a"), Card("b"))
-        Dim settings As New FontForm()
-        settings.Show()
-        Assert.Equal(9, settings.FontUD.Value)
-        settings.FontUD.Value = 16
-        settings.CheckNumCap.Checked = True
-        settings.CappedNum.Value = 50
-        settings.ReturnActivated.Checked = True
-        settings.MenuItem2.PerformClick()
-        Assert.False(f.ReturnActivated)
-        settings = New FontForm()
-        settings.Show()
-        settings.FontUD.Value = 16
-        settings.CheckNumCap.Checked = True
-        settings.CappedNum.Value = 50
-        settings.ReturnActivated.Checked = True
-        settings.MenuItem1.PerformClick()
+        For Each choice As Func(Of FontForm, MenuItem) In {Function(s As FontForm) s.MenuItem2, Function(s As FontForm) s.MenuItem1}
+            Dim settings As New FontForm()
+            settings.Show()
+            Assert.Equal(9, settings.FontUD.Value)
+            settings.FontUD.Value = 16
+            settings.CheckNumCap.Checked = True
+            settings.CappedNum.Value = 50
+            settings.ReturnActivated.Checked = True
+            choice(settings).PerformClick()
+            Assert.Equal(choice(settings) Is settings.MenuItem1, f.ReturnActivated)
+        Next
         Assert.Equal(16, f.ABox.Font.Size)
         Assert.True(f.IsNumCapped AndAlso f.CappedNum = 50 AndAlso f.FontSize = 16)
         Raise(f, "OnKeyDown", New KeyEventArgs(Keys.Enter))
