@@ -99,6 +99,10 @@ Public Class EtudeTests
             PressEnter(Editor.NumBox)
             Assert.Equal(jump.Shown, Editor.Qbox.Text)
         Next
+        Type("a2")
+        Editor.NumBox.Text = "2"
+        PressEnter(Editor.NumBox)
+        Assert.Equal({"a2", "b", "c", ""}, Cards())
         Editor.NumBox.Text = "two"
         Using d As New Dialogs("OK")
             PressEnter(Editor.NumBox)
@@ -114,6 +118,7 @@ Public Class EtudeTests
         Answer(Editor.新規作成NToolStripMenuItem, "Yes")
         Assert.Equal({""}, Cards())
         Assert.Equal("", Editor.Qbox.Text)
+        Assert.False(Editor.上書き保存SToolStripMenuItem.Enabled)
     End Sub
 
     <Fact>
@@ -209,8 +214,10 @@ Public Class EtudeTests
         Editor.ForBtn.PerformClick()
         Type("b", "", 9)
         Editor.BackBtn.PerformClick()
+        Editor.Qbox.Text = "a2"
         Answer(Editor.ステータス初期化ToolStripMenuItem, "Yes")
         Assert.Equal({0, 0}, Editor.QCardArray.Select(Function(c) c.Status))
+        Assert.Equal({"a2", "b"}, Cards())
         Assert.Equal(0, Editor.StatusUD.Value)
     End Sub
 

@@ -288,9 +288,11 @@ Public Class FlashCardTests
         search.SearchBox.Text = "c.t"
         search.FindBtn.PerformClick()
         Assert.Equal({"cat", "cut"}, search.ResultList.Items.Cast(Of String)())
-        search.SearchBox.Text = "zebra"
-        search.FindBtn.PerformClick()
-        Assert.Equal({"見つかりませんでした"}, search.ResultList.Items.Cast(Of String)())
+        For Each pattern As String In {"zebra", "dog ("}
+            search.SearchBox.Text = pattern
+            search.FindBtn.PerformClick()
+            Assert.Equal({"見つかりませんでした"}, search.ResultList.Items.Cast(Of String)())
+        Next
         Assert.Equal({"c.t"}, f.SearchHistory.Cast(Of String)())
         search.SearchBox.Text = "dog-ans"
         search.FindBtn.PerformClick()

@@ -11,13 +11,16 @@ Public Class FindForm
         ResultList.Items.Clear()
         tempArray.Clear()
 
-        For index = 0 To MainForm.QCardArray.Length - 1
-            ' The search text is a regular expression, not plain text. An empty pattern matches
-            ' every card, and an invalid one throws.
-            If System.Text.RegularExpressions.Regex.IsMatch(MainForm.QCardArray(index).Qstr, searchStr) Or System.Text.RegularExpressions.Regex.IsMatch(MainForm.QCardArray(index).Astr, searchStr) Then
-                tempArray.Add(index)
-            End If
-        Next
+        Try
+            For index = 0 To MainForm.QCardArray.Length - 1
+                ' The search text is a regular expression, not plain text. An empty pattern
+                ' matches every card, and an invalid one, such as an unclosed bracket, matches none.
+                If System.Text.RegularExpressions.Regex.IsMatch(MainForm.QCardArray(index).Qstr, searchStr) Or System.Text.RegularExpressions.Regex.IsMatch(MainForm.QCardArray(index).Astr, searchStr) Then
+                    tempArray.Add(index)
+                End If
+            Next
+        Catch ex As ArgumentException
+        End Try
 
         For Each idx As Integer In tempArray
             ResultList.Items.Add(MainForm.QCardArray(idx).Qstr)
@@ -34,6 +37,7 @@ Public Class FindForm
             ' This row has no entry in tempArray, which is why the Enter handler checks the index
             ' range.
             ResultList.Items.Add("見つかりませんでした")
+            MenuStudy.Enabled = False
         End If
     End Sub
 

@@ -255,17 +255,16 @@ Public Class MainForm
         Try
             If CardOpen.ShowDialog() = DialogResult.OK Then
                 Dim s As String
-                Dim QCardFS As FileStream
                 Dim temparray As QCard()
                 Dim XML As System.Xml.Serialization.XmlSerializer = _
                     New System.Xml.Serialization.XmlSerializer( _
                     GetType(QCard()))
-                QCardFS = New FileStream(CardOpen.FileName, FileMode.Open)
-                temparray = DirectCast(XML.Deserialize(QCardFS), QCard())
+                Using QCardFS As New FileStream(CardOpen.FileName, FileMode.Open)
+                    temparray = DirectCast(XML.Deserialize(QCardFS), QCard())
+                End Using
                 ' The file name is stored only after the XML has been read, so a failed load
                 ' keeps the earlier save target.
                 QCardFileName = CardOpen.FileName
-                QCardFS.Close()
                 FileNameLbl.Text = IO.Path.GetFileNameWithoutExtension(CardOpen.FileName)
                 ' A final card with an empty question is dropped before the set is used.
                 If temparray(temparray.Length - 1).Qstr = "" Then _
@@ -303,21 +302,25 @@ Public Class MainForm
 
     Private Sub MenuItemSaveFIle_Click(ByVal sender As System.Object, _
     ByVal e As System.EventArgs) Handles MenuItemSaveFIle.Click
-        XML_Save()
+        ' A failed write is reported, and the grading stays marked as unsaved.
+        Try
+            XML_Save()
+        Catch ex As Exception
+            MessageBox.Show(ex.Message, "結果通知")
+        End Try
     End Sub
 
     Private Sub XML_Save()
         ' Nothing is saved, settings included, until a set has been loaded.
         If QCardFileName <> "" Then
-            Dim objFile As FileStream
             Dim XML As System.Xml.Serialization.XmlSerializer
             XML = New System.Xml.Serialization.XmlSerializer _
                 (GetType(QCard()))
             ' FileMode.Create replaces the existing file contents with the current cards.
-            objFile = New FileStream(QCardFileName, _
+            Using objFile As New FileStream(QCardFileName, _
                 FileMode.Create)
-            XML.Serialize(objFile, QCardArray)
-            objFile.Close()
+                XML.Serialize(objFile, QCardArray)
+            End Using
             ' Settings are written only as part of a card save.
             Call SaveSetting()
             IsEditted = False
@@ -485,13 +488,13 @@ Public Class MainForm
         MenuS1.Text = StatusTxt(1)
         MenuS2.Text = StatusTxt(2)
         Try
-            Dim Sr As StreamReader = New StreamReader("Program Files\FlashCardMobile\leapdays.txt", Encoding.GetEncoding(65001))
-            For i = 0 To 15
-                ' A line that is not a number throws, and the catch then resets all 16
-                ' intervals, including those already read.
-                LeapDays(i) = CInt(Sr.ReadLine)
-            Next
-            Sr.Close()
+            Using Sr As StreamReader = New StreamReader("Program Files\FlashCardMobile\leapdays.txt", Encoding.GetEncoding(65001))
+                For i = 0 To 15
+                    ' A line that is not a number throws, and the catch then resets all 16
+                    ' intervals, including those already read.
+                    LeapDays(i) = CInt(Sr.ReadLine)
+                Next
+            End Using
         Catch ex As Exception
             ' These are the default intervals in days, indexed by status before promotion.
             ' From status 4 on they follow Fibonacci numbers, with 365 for the top level.
@@ -547,11 +550,12 @@ Public Class MainForm
             ' A failed read leaves every setting at its current value, because the fields are
             ' assigned only after the whole file deserializes.
             Try
-                Dim FSt As New FileStream(FilePath, _
+                Dim ST As SettingClass
+                Using FSt As New FileStream(FilePath, _
                     FileMode.Open)
-                Dim ST = DirectCast(XML.Deserialize(FSt), _
-                SettingClass)
-                FSt.Close()
+                    ST = DirectCast(XML.Deserialize(FSt), _
+                    SettingClass)
+                End Using
                 FontSize = ST.FontSize
                 BoxRatio = ST.BoxRatio
                 IsNumCapped = ST.IsNumCapped

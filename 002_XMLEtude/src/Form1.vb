@@ -16,7 +16,8 @@ Public Class Form1
     End Class
 
     ''' <summary>
-    ''' Starts with one slot; ShinkiSakusei makes it one blank card on load and on 新規作成. CardShow reads
+    ''' Starts with one slot; ShinkiSakusei makes it one blank card on load and on 新規作成, and turns
+    ''' off the overwrite save so the new set can't go over the old file. CardShow reads
     ''' QCardArray(CurrentNo) without a length check, so code here must not leave the array empty.
     ''' </summary>
     Public QCardArray(0) As QCard
@@ -41,6 +42,7 @@ Public Class Form1
         QCardArray(0).Number = 0
         QCardArray(0).Status = 0
         QCardArray(0).Edate = Today
+        上書き保存SToolStripMenuItem.Enabled = False
         CardShow(0)
 
     End Sub
@@ -144,6 +146,7 @@ Public Class Form1
                 ' Going through Double accepts input such as "3.6". CInt rounds halves to even
                 ' (2.5 gives 2), and CardShow clamps the result.
                 Dim i As Integer = CInt(Double.Parse(NumBox.Text))
+                CardSave()
                 CardShow(i)
 
             Else
@@ -194,7 +197,12 @@ Public Class Form1
     End Sub
 
     Private Sub 名前をつけて保存VToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 名前をつけて保存VToolStripMenuItem.Click
-        NewNameSave()
+        ' A failed write is reported and leaves the cards as they are.
+        Try
+            NewNameSave()
+        Catch ex As Exception
+            MessageBox.Show(ex.Message, "結果通知")
+        End Try
     End Sub
 
 
@@ -218,13 +226,12 @@ Public Class Form1
 
             End If
 
-            Dim myFs As System.IO.FileStream
             Dim mySerializer As New System.Xml.Serialization.XmlSerializer(GetType(QCard()))
-            myFs = New System.IO.FileStream(FDialog.FileName, System.IO.FileMode.Create)
-            mySerializer.Serialize(myFs, QCardArray)
+            Using myFs As New System.IO.FileStream(FDialog.FileName, System.IO.FileMode.Create)
+                mySerializer.Serialize(myFs, QCardArray)
+            End Using
             ' A known file name is what the overwrite save and the HTML overview depend on.
             QCardFileName = FDialog.FileName
-            myFs.Close()
             上書き保存SToolStripMenuItem.Enabled = True
 
         End If
@@ -252,13 +259,12 @@ Public Class Form1
         Try
             If FDialog.ShowDialog = Windows.Forms.DialogResult.OK Then
                 Dim Tcount As Integer
-                Dim myFs As System.IO.FileStream
                 Dim TmpArray() As QCard
                 Dim mySerializer As New System.Xml.Serialization.XmlSerializer(GetType(QCard()))
-                myFs = New System.IO.FileStream(FDialog.FileName, System.IO.FileMode.Open)
-                TmpArray = CType(mySerializer.Deserialize(myFs), QCard())
+                Using myFs As New System.IO.FileStream(FDialog.FileName, System.IO.FileMode.Open)
+                    TmpArray = CType(mySerializer.Deserialize(myFs), QCard())
+                End Using
                 QCardFileName = FDialog.FileName
-                myFs.Close()
                 Tcount = TmpArray.Length
                 ReDim QCardArray(Tcount - 1)
                 Array.Copy(TmpArray, QCardArray, TmpArray.Length)
@@ -293,13 +299,17 @@ Public Class Form1
 
     Private Sub 上書き保存SToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 上書き保存SToolStripMenuItem.Click
         CardSave()
-        Dim myFs As System.IO.FileStream
         Dim mySerializer As New System.Xml.Serialization.XmlSerializer(GetType(QCard()))
         ' Relies on QCardFileName being set. The menu item starts disabled and is enabled only
-        ' after a save-as or a load.
-        myFs = New System.IO.FileStream(QCardFileName, System.IO.FileMode.Create)
-        mySerializer.Serialize(myFs, QCardArray)
-        myFs.Close()
+        ' after a save-as or a load, and disabled again by 新規作成. A failed write is reported
+        ' and leaves the cards as they are.
+        Try
+            Using myFs As New System.IO.FileStream(QCardFileName, System.IO.FileMode.Create)
+                mySerializer.Serialize(myFs, QCardArray)
+            End Using
+        Catch ex As Exception
+            MessageBox.Show(ex.Message, "結果通知")
+        End Try
 
     End Sub
 
@@ -338,6 +348,8 @@ Public Class Form1
         End If
 
 
+        ' The shown card's edits are kept first, or the redisplay below would drop them.
+        CardSave()
         Dim i As Integer
         For i = 0 To QCardArray.Length - 1
             QCardArray(i).Status = 0
@@ -458,8 +470,8 @@ Public Class Form1
 
                     ' A literal backslash-n pair in the file becomes a line break in the card.
                     With QCardArray(CurrentNo)
-                        .Qstr = qstr.Replace("\n", vbCrLf) '改行が入っていた場合はここで復活。
-                        .Astr = astr.Replace("\n", vbCrLf)
+                        .Qstr = qstr.Replace("\n", vbLf) '改行が入っていた場合はここで復活。
+                        .Astr = astr.Replace("\n", vbLf)
                         .Status = 0
                         .Edate = Today
                     End With
