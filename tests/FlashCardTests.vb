@@ -56,7 +56,7 @@ Public Class FlashCardTests
         Load(f, CardSet(cards))
         f.MenuRegular.PerformClick()
         f.MenuAll.PerformClick()
-        f.MenuStart.PerformClick()
+        f.MenuStudyStart.PerformClick()
         Return f
     End Function
 
@@ -78,7 +78,7 @@ Public Class FlashCardTests
         Assert.True(f.IsNumCapped AndAlso f.CappedNum = 20 AndAlso f.ReturnActivated)
         Assert.False(f.IsActivated)
         Load(f, CardSet(Card("a")))
-        f.MenuStart.PerformClick()
+        f.MenuStudyStart.PerformClick()
         f.MainBtn.PerformClick()
         Assert.Equal("S1 -->", f.MainBtn.Text)
         f.FwdBtn.PerformClick()
@@ -172,18 +172,18 @@ Public Class FlashCardTests
         Dim f As MainForm = Main()
         Load(f, CardSet(Card("new"), Card("weak", 1), Card("due", 5, -1), Card("later", 5, 3), Card("top", 15, -1)))
         f.MenuS3.PerformClick()
-        f.MenuStart.PerformClick()
+        f.MenuStudyStart.PerformClick()
         Assert.Equal("(1/1)", f.CounterLbl.Text)
         Assert.Equal("due", f.QBox.Text)
         f.MenuS1.PerformClick()
-        f.MenuStart.PerformClick()
+        f.MenuStudyStart.PerformClick()
         Assert.Equal("weak", f.QBox.Text)
         f.MenuS2.PerformClick()
-        f.MenuStart.PerformClick()
+        f.MenuStudyStart.PerformClick()
         Assert.Equal("指定した出題範囲の問題はありません。", f.QBox.Text)
         Assert.Equal("(--/--)", f.CounterLbl.Text)
         f.MenuAll.PerformClick()
-        f.MenuStart.PerformClick()
+        f.MenuStudyStart.PerformClick()
         Assert.Equal("(1/5)", f.CounterLbl.Text)
     End Sub
 
@@ -193,12 +193,12 @@ Public Class FlashCardTests
         Load(f, CardSet("kdbfjaighlce".Select(Function(c) Card(c.ToString())).ToArray()))
         f.MenuAll.PerformClick()
         f.MenuAlphabet.PerformClick()
-        f.MenuStart.PerformClick()
+        f.MenuStudyStart.PerformClick()
         Assert.Equal("abcdefghijkl", String.Concat(f.QOrder.Select(Function(i) f.QCardArray(i).Qstr)))
         f.MenuRandom.PerformClick()
         f.IsNumCapped = True
         f.CappedNum = 10
-        f.MenuStart.PerformClick()
+        f.MenuStudyStart.PerformClick()
         Assert.Equal(10, f.QOrder.Distinct().Count())
         f.MenuLast.PerformClick()
         f.FwdBtn.PerformClick()
@@ -262,7 +262,7 @@ Public Class FlashCardTests
     <Fact>
     Public Sub F8_Settings_ApplyOnSaveAndNotOnCancel()
         Dim f As MainForm = Study(Card("a"), Card("b"))
-        For Each choice As Func(Of FontForm, MenuItem) In {Function(s As FontForm) s.MenuItem2, Function(s As FontForm) s.MenuItem1}
+        For Each choice As Func(Of FontForm, MenuItem) In {Function(s As FontForm) s.CancelMenu, Function(s As FontForm) s.SaveMenu}
             Dim settings As New FontForm()
             settings.Show()
             Assert.Equal(9, settings.FontUD.Value)
@@ -271,7 +271,7 @@ Public Class FlashCardTests
             settings.CappedNum.Value = 50
             settings.ReturnActivated.Checked = True
             choice(settings).PerformClick()
-            Assert.Equal(choice(settings) Is settings.MenuItem1, f.ReturnActivated)
+            Assert.Equal(choice(settings) Is settings.SaveMenu, f.ReturnActivated)
         Next
         Assert.Equal(16, f.ABox.Font.Size)
         Assert.True(f.IsNumCapped AndAlso f.CappedNum = 50 AndAlso f.FontSize = 16)

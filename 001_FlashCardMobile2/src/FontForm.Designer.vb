@@ -21,8 +21,8 @@ Partial Class FontForm
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
         Me.mainMenu1 = New System.Windows.Forms.MainMenu
-        Me.MenuItem1 = New System.Windows.Forms.MenuItem
-        Me.MenuItem2 = New System.Windows.Forms.MenuItem
+        Me.SaveMenu = New System.Windows.Forms.MenuItem
+        Me.CancelMenu = New System.Windows.Forms.MenuItem
         Me.FontUD = New System.Windows.Forms.NumericUpDown
         Me.Label1 = New System.Windows.Forms.Label
         Me.TestLbl = New System.Windows.Forms.Label
@@ -35,16 +35,16 @@ Partial Class FontForm
         '
         'mainMenu1
         '
-        Me.mainMenu1.MenuItems.Add(Me.MenuItem1)
-        Me.mainMenu1.MenuItems.Add(Me.MenuItem2)
+        Me.mainMenu1.MenuItems.Add(Me.SaveMenu)
+        Me.mainMenu1.MenuItems.Add(Me.CancelMenu)
         '
-        'MenuItem1
+        'SaveMenu
         '
-        Me.MenuItem1.Text = "Save Settings"
+        Me.SaveMenu.Text = "Save Settings"
         '
-        'MenuItem2
+        'CancelMenu
         '
-        Me.MenuItem2.Text = "Cancel"
+        Me.CancelMenu.Text = "Cancel"
         '
         'FontUD
         '
@@ -133,8 +133,8 @@ Partial Class FontForm
     Friend WithEvents FontUD As System.Windows.Forms.NumericUpDown
     Friend WithEvents Label1 As System.Windows.Forms.Label
     Friend WithEvents TestLbl As System.Windows.Forms.Label
-    Friend WithEvents MenuItem1 As System.Windows.Forms.MenuItem
-    Friend WithEvents MenuItem2 As System.Windows.Forms.MenuItem
+    Friend WithEvents SaveMenu As System.Windows.Forms.MenuItem
+    Friend WithEvents CancelMenu As System.Windows.Forms.MenuItem
     Friend WithEvents Label2 As System.Windows.Forms.Label
     Friend WithEvents CheckNumCap As System.Windows.Forms.CheckBox
     Friend WithEvents CappedNum As System.Windows.Forms.NumericUpDown

@@ -32,11 +32,11 @@ Partial Class MainForm
         Me.MenuHideAbox = New System.Windows.Forms.MenuItem()
         Me.MenuHideQBox = New System.Windows.Forms.MenuItem()
         Me.MenuNoHide = New System.Windows.Forms.MenuItem()
-        Me.MenuItem7 = New System.Windows.Forms.MenuItem()
-        Me.MenuItem8 = New System.Windows.Forms.MenuItem()
+        Me.MenuFind = New System.Windows.Forms.MenuItem()
+        Me.MenuVersion = New System.Windows.Forms.MenuItem()
         Me.MenuEnd = New System.Windows.Forms.MenuItem()
         Me.StudyMenu = New System.Windows.Forms.MenuItem()
-        Me.MenuStart = New System.Windows.Forms.MenuItem()
+        Me.MenuStudyStart = New System.Windows.Forms.MenuItem()
         Me.MenuItem2 = New System.Windows.Forms.MenuItem()
         Me.MenuRegular = New System.Windows.Forms.MenuItem()
         Me.MenuRandom = New System.Windows.Forms.MenuItem()
@@ -96,8 +96,8 @@ Partial Class MainForm
         Me.OptionMenu.MenuItems.Add(Me.MenuFont)
         Me.OptionMenu.MenuItems.Add(Me.MenuEditable)
         Me.OptionMenu.MenuItems.Add(Me.MenuItem6)
-        Me.OptionMenu.MenuItems.Add(Me.MenuItem7)
-        Me.OptionMenu.MenuItems.Add(Me.MenuItem8)
+        Me.OptionMenu.MenuItems.Add(Me.MenuFind)
+        Me.OptionMenu.MenuItems.Add(Me.MenuVersion)
         Me.OptionMenu.Text = "オプション"
         '
         'MenuFont
@@ -128,13 +128,13 @@ Partial Class MainForm
         '
         Me.MenuNoHide.Text = "隠さない"
         '
-        'MenuItem7
+        'MenuFind
         '
-        Me.MenuItem7.Text = "検索"
+        Me.MenuFind.Text = "検索"
         '
-        'MenuItem8
+        'MenuVersion
         '
-        Me.MenuItem8.Text = "バージョン情報"
+        Me.MenuVersion.Text = "バージョン情報"
         '
         'MenuEnd
         '
@@ -143,15 +143,15 @@ Partial Class MainForm
         'StudyMenu
         '
         Me.StudyMenu.Enabled = False
-        Me.StudyMenu.MenuItems.Add(Me.MenuStart)
+        Me.StudyMenu.MenuItems.Add(Me.MenuStudyStart)
         Me.StudyMenu.MenuItems.Add(Me.MenuItem2)
         Me.StudyMenu.MenuItems.Add(Me.MenuItem3)
         Me.StudyMenu.MenuItems.Add(Me.MenuItem4)
         Me.StudyMenu.Text = "学習"
         '
-        'MenuStart
+        'MenuStudyStart
         '
-        Me.MenuStart.Text = "学習開始"
+        Me.MenuStudyStart.Text = "学習開始"
         '
         'MenuItem2
         '
@@ -344,7 +344,7 @@ Partial Class MainForm
     Friend WithEvents MenuS1 As System.Windows.Forms.MenuItem
     Friend WithEvents MenuS2 As System.Windows.Forms.MenuItem
     Friend WithEvents MenuS3 As System.Windows.Forms.MenuItem
-    Friend WithEvents MenuStart As System.Windows.Forms.MenuItem
+    Friend WithEvents MenuStudyStart As System.Windows.Forms.MenuItem
     Friend WithEvents StatusLbl As System.Windows.Forms.Label
     Friend WithEvents CounterLbl As System.Windows.Forms.Label
     Friend WithEvents MenuEnd As System.Windows.Forms.MenuItem
@@ -363,8 +363,8 @@ Partial Class MainForm
     Friend WithEvents MenuHideAbox As System.Windows.Forms.MenuItem
     Friend WithEvents MenuHideQBox As System.Windows.Forms.MenuItem
     Friend WithEvents MenuNoHide As System.Windows.Forms.MenuItem
-    Friend WithEvents MenuItem7 As System.Windows.Forms.MenuItem
-    Friend WithEvents MenuItem8 As System.Windows.Forms.MenuItem
+    Friend WithEvents MenuFind As System.Windows.Forms.MenuItem
+    Friend WithEvents MenuVersion As System.Windows.Forms.MenuItem
     Friend WithEvents MenuItem4 As System.Windows.Forms.MenuItem
     Friend WithEvents MenuFirst As System.Windows.Forms.MenuItem
     Friend WithEvents MenuLast As System.Windows.Forms.MenuItem

@@ -66,7 +66,7 @@ Public Class MainForm
         Call InitialSetting()
     End Sub
 
-    Private Sub MenuStart_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuStart.Click
+    Private Sub MenuStart_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuStudyStart.Click
         Dim i As Integer
         Dim TemporaryArray As New List(Of Integer)
         i = 0
@@ -698,32 +698,32 @@ Public Class MainForm
     End Sub
 
 
-    Private Sub MenuItem8_Click_1(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuItem8.Click
+    Private Sub MenuItem8_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuVersion.Click
         Dim CreditF As New CreditForm
         CreditF.Owner = Me
         CreditF.Show()
     End Sub
 
-    Private Sub MenuItem7_Click_1(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuItem7.Click
+    Private Sub MenuItem7_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuFind.Click
         Dim FindF As New FindForm
         FindF.Show()
     End Sub
 
-    Private Sub MenuHideAbox_Click_1(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuHideAbox.Click
+    Private Sub MenuHideAbox_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuHideAbox.Click
         MenuHideAbox.Checked = True
         MenuHideQBox.Checked = False
         MenuNoHide.Checked = False
         Call BoxHide()
     End Sub
 
-    Private Sub MenuHideQBox_Click_1(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuHideQBox.Click
+    Private Sub MenuHideQBox_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuHideQBox.Click
         MenuHideAbox.Checked = False
         MenuHideQBox.Checked = True
         MenuNoHide.Checked = False
         Call BoxHide()
     End Sub
 
-    Private Sub MenuNoHide_Click_1(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuNoHide.Click
+    Private Sub MenuNoHide_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuNoHide.Click
         MenuHideAbox.Checked = False
         MenuHideQBox.Checked = False
         MenuNoHide.Checked = True
@@ -731,16 +731,16 @@ Public Class MainForm
 
     End Sub
 
-    Private Sub MenuFont_Click_1(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuFont.Click
+    Private Sub MenuFont_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuFont.Click
         Dim FontF As New FontForm
         FontF.Show()
     End Sub
 
-    Private Sub MenuEditable_Click_1(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuEditable.Click
+    Private Sub MenuEditable_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuEditable.Click
         MenuEditable.Checked = Not MenuEditable.Checked
     End Sub
 
-    Private Sub MenuFirst_Click_1(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuFirst.Click
+    Private Sub MenuFirst_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuFirst.Click
         If IsOnStudy Then
             CurrentNo = 0
             ShowQuestion()
@@ -748,7 +748,7 @@ Public Class MainForm
     End Sub
 
 
-    Private Sub MenuLast_Click_1(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuLast.Click
+    Private Sub MenuLast_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuLast.Click
         If IsOnStudy Then
             ' With an empty list this gives -1, and ShowQuestion handles the empty case first.
             CurrentNo = QOrder.Length - 1

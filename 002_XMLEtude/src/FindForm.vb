@@ -1,9 +1,9 @@
 Public Class FindForm
     ''' <summary>
     ''' Indices into the owner's QCardArray, one per ResultList row in the same order, so row i
-    ''' shows card tempArray(i).
+    ''' shows card FoundIndices(i).
     ''' </summary>
-    Public tempArray As New List(Of Integer)
+    Public FoundIndices As New List(Of Integer)
 
     Private Sub FindForm_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         For Each word As String In CType(Owner, Form1).SearchedWordArray
@@ -15,7 +15,7 @@ Public Class FindForm
         Dim OwnerForm As Form1 = CType(Owner, Form1)
         Dim searchStr As String = SearchBox.Text
         ResultList.Items.Clear()
-        tempArray.Clear()
+        FoundIndices.Clear()
         If searchStr = "" Then Exit Sub
 
         For i As Integer = 0 To OwnerForm.QCardArray.Length - 1
@@ -27,7 +27,7 @@ Public Class FindForm
             OwnerForm.SearchedWordArray.AddLast(searchStr)
             SearchBox.Items.Add(searchStr)
         End If
-        If tempArray.Count = 0 Then ResultList.Items.Add("見つかりませんでした")
+        If FoundIndices.Count = 0 Then ResultList.Items.Add("見つかりませんでした")
     End Sub
 
     ''' <summary>
@@ -42,14 +42,14 @@ Public Class FindForm
             Dim e As Integer = p + word.Length
             ResultList.Items.Add(i.ToString & ": " & text.Substring(s, p - s).PadLeft(10) & " [" & word & "] " & _
                 text.Substring(e, Math.Min(10, text.Length - e)))
-            tempArray.Add(i)
+            FoundIndices.Add(i)
             p = text.IndexOf(word, e)
         End While
     End Sub
 
     Private Sub ShowChosenCard()
-        If ResultList.SelectedIndex < 0 OrElse ResultList.SelectedIndex >= tempArray.Count Then Return
-        CType(Owner, Form1).CardShow(tempArray(ResultList.SelectedIndex))
+        If ResultList.SelectedIndex < 0 OrElse ResultList.SelectedIndex >= FoundIndices.Count Then Return
+        CType(Owner, Form1).CardShow(FoundIndices(ResultList.SelectedIndex))
         Me.Close()
     End Sub
 
