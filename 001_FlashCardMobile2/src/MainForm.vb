@@ -67,9 +67,7 @@ Public Class MainForm
     End Sub
 
     Private Sub MenuStart_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuStudyStart.Click
-        Dim i As Integer
         Dim TemporaryArray As New List(Of Integer)
-        i = 0
 
         ' Range 0, 1 and 2 match that exact status. Range 3 to 8 selects due reviews, and 9 or
         ' above takes every card. The menus only ever set 0, 1, 2, 3 and 9.
@@ -96,7 +94,6 @@ Public Class MainForm
         ' An empty selection ends study mode, so the main button and the Forward and Back
         ' moves do nothing until study is started again.
         If 0 < TemporaryArray.Count Then
-            ReDim QOrder(TemporaryArray.Count - 1)
             QOrder = TemporaryArray.ToArray
             StudyStart()
         Else
@@ -113,13 +110,13 @@ Public Class MainForm
     ''' Builds the study order in QOrder, trims it to the cap and shows the first card.
     ''' </summary>
     Public Sub StudyStart()
-        Dim Orders() As Double, obj As New Random, i As Integer
+        Dim Orders() As Double, Generator As New Random, i As Integer
 
         If IsOrderRandom = True Then
             ReDim Orders(QOrder.Length - 1)
 
             For i = 0 To QOrder.Length - 1
-                Orders(i) = obj.Next
+                Orders(i) = Generator.Next
             Next
             ' This shuffles by sorting random keys with QOrder as the companion array, so
             ' QOrder is permuted in the same moves as the keys.
@@ -177,8 +174,8 @@ Public Class MainForm
             Call BoxHide()
             ' XML reading turns line breaks into a lone LF, but a multiline TextBox needs CR
             ' LF to break lines.
-            QBox.Text = QCardArray(QOrder(CurrentNo)).Qstr.Replace(ChrW(10), ChrW(13) & ChrW(10))
-            ABox.Text = QCardArray(QOrder(CurrentNo)).Astr.Replace(ChrW(10), ChrW(13) & ChrW(10))
+            QBox.Text = QCardArray(QOrder(CurrentNo)).Qstr.Replace(vbLf, vbCrLf)
+            ABox.Text = QCardArray(QOrder(CurrentNo)).Astr.Replace(vbLf, vbCrLf)
             MainBtn.Text = "OPEN"
             BackBtn.Text = "<---"
             FwdBtn.Text = "--->"
@@ -188,7 +185,7 @@ Public Class MainForm
             StatusLbl.Text = "ステータス：" & StatusTxt(QCardArray(QOrder(CurrentNo)).Status)
             MainBtn.Focus()
         Catch ex As Exception
-            QBox.Text = "適切でないファイルを開いたか、" & ChrW(13) & ChrW(10) & "問題集ファイルが壊れています。" & ChrW(13) & ChrW(10) & "問題集を読み込みなおしてください。"
+            QBox.Text = "適切でないファイルを開いたか、" & vbCrLf & "問題集ファイルが壊れています。" & vbCrLf & "問題集を読み込みなおしてください。"
             System.Threading.Thread.Sleep(2000)
         End Try
     End Sub
@@ -294,7 +291,7 @@ Public Class MainForm
                 IsEditted = False
             End If
         Catch ex As Exception
-            MessageBox.Show(ex.Message & ChrW(13) & ChrW(10) & "適切なファイルではありません。", _
+            MessageBox.Show(ex.Message & vbCrLf & "適切なファイルではありません。", _
             "結果通知")
         End Try
     End Sub
@@ -453,15 +450,15 @@ Public Class MainForm
         MainBtn.Enabled = False
         BackBtn.Enabled = False
         FwdBtn.Enabled = False
-        QBox.Text = "【操作方法】" & ChrW(13) & ChrW(10) & _
-            "１．「メニュー」→「読み込み」：問題集のファイルを読み込む。" & ChrW(13) & ChrW(10) & _
-            "２．「学習」→「出題順」「出題範囲」を設定。" & ChrW(13) & ChrW(10) & _
+        QBox.Text = "【操作方法】" & vbCrLf & _
+            "１．「メニュー」→「読み込み」：問題集のファイルを読み込む。" & vbCrLf & _
+            "２．「学習」→「出題順」「出題範囲」を設定。" & vbCrLf & _
             "３．「学習」→「学習開始」"
         Try
             ' This reads 16 status names as UTF-8, one per line. The path has no leading
             ' backslash, so it resolves against the current directory. A short file leaves the
             ' missing names as Nothing rather than falling back to the defaults.
-            Dim Sr As StreamReader = New StreamReader("Program Files\FlashCardMobile\statusname.txt", Encoding.GetEncoding(65001))
+            Dim Sr As StreamReader = New StreamReader("Program Files\FlashCardMobile\statusname.txt", Encoding.UTF8)
             For i = 0 To 15
                 StatusTxt(i) = Sr.ReadLine
             Next
@@ -488,7 +485,7 @@ Public Class MainForm
         MenuS1.Text = StatusTxt(1)
         MenuS2.Text = StatusTxt(2)
         Try
-            Using Sr As StreamReader = New StreamReader("Program Files\FlashCardMobile\leapdays.txt", Encoding.GetEncoding(65001))
+            Using Sr As StreamReader = New StreamReader("Program Files\FlashCardMobile\leapdays.txt", Encoding.UTF8)
                 For i = 0 To 15
                     ' A line that is not a number throws, and the catch then resets all 16
                     ' intervals, including those already read.
@@ -639,19 +636,15 @@ Public Class MainForm
     End Sub
 
     Private Sub Rewrite()
-        Dim TBoxWidth As Integer, TBoxHeight As Integer
-        Dim TFileNameLblHeight As Integer, Margin As Integer = 0
-        Dim TButtonWidth As Integer, TAssistABoxHeight As Integer
+        Dim TBoxWidth As Integer, Margin As Integer = 0
+        Dim TButtonWidth As Integer
         Dim FontObj As Font
 
 
-        TFileNameLblHeight = FileNameLbl.Size.Height
         '''タイトルBox
 
         TBoxWidth = Me.Width - 2
-        TBoxHeight = (Me.Height - TFileNameLblHeight - Margin - 100) / 2
 
-        TAssistABoxHeight = Me.Height - FileNameLbl.Height - BackBtn.Height - StatusLbl.Height - 3
         ' The panel fills the height left after the file name label, the button row and the
         ' status bar, minus 3 pixels.
         BoxPanel.Size = New Size(TBoxWidth, Me.Height - FileNameLbl.Height - BackBtn.Height - StatusLbl.Height - 3)
