@@ -184,12 +184,12 @@ Public Class EtudeTests
     Public Sub E8_Exit_AsksFirstAndNoKeepsTheWindow()
         Dim messages As List(Of String)
         Using d As New Dialogs("No")
-            Editor.SToolStripMenuItem.PerformClick()
+            Editor.終了XToolStripMenuItem.PerformClick()
             messages = d.Messages
         End Using
         Assert.Equal({"保存していないデータは破棄されます。" & vbCrLf & "よろしいですか？"}, messages)
         Assert.True(Editor.Visible)
-        Answer(Editor.SToolStripMenuItem, "Yes")
+        Answer(Editor.終了XToolStripMenuItem, "Yes")
         Assert.False(Editor.Visible)
     End Sub
 
@@ -282,7 +282,7 @@ Public Class EtudeTests
 
     <Fact>
     Public Sub E15_About_ShowsTheNameAndVersion()
-        Editor.AboutToolStripMenuItem1.PerformClick()
+        Editor.バージョン情報ToolStripMenuItem.PerformClick()
         Dim about As AboutForm = Application.OpenForms.OfType(Of AboutForm)().Single()
         Assert.Equal("問題集メーカー", about.NameLbl.Text)
         Assert.Matches("^Version \d+\.\d+\.\d+\.\d+$", about.VersionLbl.Text)

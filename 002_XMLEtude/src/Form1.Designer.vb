@@ -30,14 +30,14 @@ Partial Class Form1
         Me.名前をつけて保存VToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.読み込みLToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.Txtファイル読み込みToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
-        Me.SToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.終了XToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.オプションOToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.一覧表作成ToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.ステータス初期化ToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.フォントFToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.AboutToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.ヘルプToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
-        Me.AboutToolStripMenuItem1 = New System.Windows.Forms.ToolStripMenuItem()
+        Me.バージョン情報ToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.Qbox = New System.Windows.Forms.TextBox()
         Me.Abox = New System.Windows.Forms.TextBox()
         Me.NumBox = New System.Windows.Forms.TextBox()
@@ -65,7 +65,7 @@ Partial Class Form1
         '
         'ファイルFToolStripMenuItem
         '
-        Me.ファイルFToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.新規作成NToolStripMenuItem, Me.上書き保存SToolStripMenuItem, Me.名前をつけて保存VToolStripMenuItem, Me.読み込みLToolStripMenuItem, Me.Txtファイル読み込みToolStripMenuItem, Me.SToolStripMenuItem})
+        Me.ファイルFToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.新規作成NToolStripMenuItem, Me.上書き保存SToolStripMenuItem, Me.名前をつけて保存VToolStripMenuItem, Me.読み込みLToolStripMenuItem, Me.Txtファイル読み込みToolStripMenuItem, Me.終了XToolStripMenuItem})
         Me.ファイルFToolStripMenuItem.Name = "ファイルFToolStripMenuItem"
         Me.ファイルFToolStripMenuItem.Size = New System.Drawing.Size(70, 20)
         Me.ファイルFToolStripMenuItem.Text = "ファイル (&F)"
@@ -101,11 +101,11 @@ Partial Class Form1
         Me.Txtファイル読み込みToolStripMenuItem.Size = New System.Drawing.Size(171, 22)
         Me.Txtファイル読み込みToolStripMenuItem.Text = "txtファイル読み込み"
         '
-        'SToolStripMenuItem
+        '終了XToolStripMenuItem
         '
-        Me.SToolStripMenuItem.Name = "SToolStripMenuItem"
-        Me.SToolStripMenuItem.Size = New System.Drawing.Size(171, 22)
-        Me.SToolStripMenuItem.Text = "終了(&X)"
+        Me.終了XToolStripMenuItem.Name = "終了XToolStripMenuItem"
+        Me.終了XToolStripMenuItem.Size = New System.Drawing.Size(171, 22)
+        Me.終了XToolStripMenuItem.Text = "終了(&X)"
         '
         'オプションOToolStripMenuItem
         '
@@ -134,7 +134,7 @@ Partial Class Form1
         '
         'AboutToolStripMenuItem
         '
-        Me.AboutToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ヘルプToolStripMenuItem, Me.AboutToolStripMenuItem1})
+        Me.AboutToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ヘルプToolStripMenuItem, Me.バージョン情報ToolStripMenuItem})
         Me.AboutToolStripMenuItem.Name = "AboutToolStripMenuItem"
         Me.AboutToolStripMenuItem.Size = New System.Drawing.Size(47, 20)
         Me.AboutToolStripMenuItem.Text = "About"
@@ -145,11 +145,11 @@ Partial Class Form1
         Me.ヘルプToolStripMenuItem.Size = New System.Drawing.Size(152, 22)
         Me.ヘルプToolStripMenuItem.Text = "ヘルプ"
         '
-        'AboutToolStripMenuItem1
+        'バージョン情報ToolStripMenuItem
         '
-        Me.AboutToolStripMenuItem1.Name = "AboutToolStripMenuItem1"
-        Me.AboutToolStripMenuItem1.Size = New System.Drawing.Size(152, 22)
-        Me.AboutToolStripMenuItem1.Text = "バージョン情報"
+        Me.バージョン情報ToolStripMenuItem.Name = "バージョン情報ToolStripMenuItem"
+        Me.バージョン情報ToolStripMenuItem.Size = New System.Drawing.Size(152, 22)
+        Me.バージョン情報ToolStripMenuItem.Text = "バージョン情報"
         '
         'Qbox
         '
@@ -295,7 +295,7 @@ Partial Class Form1
     Friend WithEvents 上書き保存SToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents 名前をつけて保存VToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents 読み込みLToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents SToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 終了XToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents オプションOToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents 一覧表作成ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ステータス初期化ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
@@ -312,7 +312,7 @@ Partial Class Form1
     Friend WithEvents Txtファイル読み込みToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents AboutToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ヘルプToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents AboutToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents バージョン情報ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents 編集ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents カード削除ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents 検索ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem

@@ -258,15 +258,13 @@ Public Class Form1
 
         Try
             If FDialog.ShowDialog = Windows.Forms.DialogResult.OK Then
-                Dim Tcount As Integer
                 Dim TmpArray() As QCard
                 Dim mySerializer As New System.Xml.Serialization.XmlSerializer(GetType(QCard()))
                 Using myFs As New System.IO.FileStream(FDialog.FileName, System.IO.FileMode.Open)
                     TmpArray = CType(mySerializer.Deserialize(myFs), QCard())
                 End Using
                 QCardFileName = FDialog.FileName
-                Tcount = TmpArray.Length
-                ReDim QCardArray(Tcount - 1)
+                ReDim QCardArray(TmpArray.Length - 1)
                 Array.Copy(TmpArray, QCardArray, TmpArray.Length)
                 上書き保存SToolStripMenuItem.Enabled = True
                 CardShow(0)
@@ -330,7 +328,7 @@ Public Class Form1
 
     End Sub
 
-    Private Sub SToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SToolStripMenuItem.Click
+    Private Sub 終了XToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 終了XToolStripMenuItem.Click
         Me.Close()
     End Sub
 
@@ -370,8 +368,8 @@ Public Class Form1
 
             Dim tmpHTML As String = _
                 "<html><head><title>" + System.Net.WebUtility.HtmlEncode(System.IO.Path.GetFileNameWithoutExtension(QCardFileName)) + "</title></head>" + _
-                "<meta http-equiv=" + Chr(34) + "content-type" + Chr(34) + " content=" + Chr(34) + "text/html; charset=UTF-8" + Chr(34) + "> " + _
-                "<Body><Table Border=" + Chr(34) + "1" + Chr(34) + ">"  'はじめ
+                "<meta http-equiv=" + ControlChars.Quote + "content-type" + ControlChars.Quote + " content=" + ControlChars.Quote + "text/html; charset=UTF-8" + ControlChars.Quote + "> " + _
+                "<Body><Table Border=" + ControlChars.Quote + "1" + ControlChars.Quote + ">"  'はじめ
             tmpHTML = tmpHTML + "<tr><td>番号</td>"
             tmpHTML = tmpHTML + "<th>質問</th>"
             tmpHTML = tmpHTML + "<th>回答</th>"
@@ -391,22 +389,20 @@ Public Class Form1
                 End If
 
                 ' The first column shows the array index, not the card's Number field.
-                tmpHTML = tmpHTML + "<td align=" + Chr(34) + "center" + Chr(34) + ">" + i.ToString + "</td>"
+                tmpHTML = tmpHTML + "<td align=" + ControlChars.Quote + "center" + ControlChars.Quote + ">" + i.ToString + "</td>"
                 ' Encoding happens before LF becomes <br>, so the inserted tags are not escaped.
                 tmpHTML = tmpHTML + "<td>" + _
                 System.Net.WebUtility.HtmlEncode(QCardArray(i).Qstr).Replace(vbLf, "<br>") + "</td>"
                 tmpHTML = tmpHTML + "<td>" + _
                 System.Net.WebUtility.HtmlEncode(QCardArray(i).Astr).Replace(vbLf, "<br>") + "</td>"
-                tmpHTML = tmpHTML + "<td align=" + Chr(34) + "center" + Chr(34) + ">" + QCardArray(i).Status.ToString + "</td>"
+                tmpHTML = tmpHTML + "<td align=" + ControlChars.Quote + "center" + ControlChars.Quote + ">" + QCardArray(i).Status.ToString + "</td>"
                 tmpHTML = tmpHTML + "<td>" + QCardArray(i).Edate.ToShortDateString + "</td></tr>"
             Next i
 
             tmpHTML = tmpHTML + "</table></body></html>" 'おわり
             Try
 
-                Dim en As System.Text.Encoding = System.Text.Encoding.GetEncoding("UTF-8")
-
-                System.IO.File.WriteAllText(tmpPath, tmpHTML, en)
+                System.IO.File.WriteAllText(tmpPath, tmpHTML, System.Text.Encoding.UTF8)
 
             Catch ex As Exception
                 MessageBox.Show("テンポラリファイルの書き込みに失敗しました")
@@ -414,9 +410,9 @@ Public Class Form1
 
             Try
                 'ブラウザで表示
-                Dim myProcess1 As New System.Diagnostics.ProcessStartInfo()
-                myProcess1.FileName = tmpPath
-                System.Diagnostics.Process.Start(myProcess1)
+                Dim startInfo As New System.Diagnostics.ProcessStartInfo()
+                startInfo.FileName = tmpPath
+                System.Diagnostics.Process.Start(startInfo)
 
             Catch ex As Exception
                 MessageBox.Show("標準のブラウザが開けませんでした。")
@@ -500,7 +496,7 @@ Public Class Form1
     End Sub
 
 
-    Private Sub AboutToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AboutToolStripMenuItem1.Click
+    Private Sub バージョン情報ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles バージョン情報ToolStripMenuItem.Click
         Dim AForm As New AboutForm
         AForm.Show()
     End Sub
@@ -511,9 +507,9 @@ Public Class Form1
         ' directory.
         Dim readMeFile As String = System.IO.Path.GetDirectoryName(System.Reflection.Assembly.GetExecutingAssembly().Location) + "\txt\manual.html"
 
-        Dim myProcess1 As New System.Diagnostics.ProcessStartInfo()
-        myProcess1.FileName = readMeFile
-        System.Diagnostics.Process.Start(myProcess1)
+        Dim startInfo As New System.Diagnostics.ProcessStartInfo()
+        startInfo.FileName = readMeFile
+        System.Diagnostics.Process.Start(startInfo)
 
     End Sub
 
