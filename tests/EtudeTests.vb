@@ -67,7 +67,7 @@ Public Class EtudeTests
     End Function
 
     <Fact>
-    Public Sub E1_Start_ShowsOneBlankCardInTheSettingsFont()
+    Public Sub Start_ShowsOneBlankCardInTheSettingsFont()
         Assert.Equal({""}, Cards())
         Assert.Equal("0", Editor.NumBox.Text)
         Assert.Equal(New Font(XML_Etude.My.Settings.FontName, XML_Etude.My.Settings.FontSize), Editor.Qbox.Font)
@@ -75,7 +75,7 @@ Public Class EtudeTests
     End Sub
 
     <Fact>
-    Public Sub E2_EditAndMove_KeepsEachCardAndAddsOneBlankAtTheEnd()
+    Public Sub EditAndMove_KeepsEachCardAndAddsOneBlankAtTheEnd()
         Type("q0", "a0" & vbCrLf & "more", 3)
         Editor.ForBtn.PerformClick()
         Editor.ForBtn.PerformClick()
@@ -92,7 +92,7 @@ Public Class EtudeTests
     End Sub
 
     <Fact>
-    Public Sub E2_EditAndMove_JumpsToATypedNumberWithinTheCards()
+    Public Sub EditAndMove_JumpsToATypedNumberWithinTheCards()
         SaveAs("a", "b", "c")
         For Each jump In {New With {.Typed = "1", .Shown = "b"}, New With {.Typed = "9", .Shown = ""}, New With {.Typed = "-4", .Shown = "a"}}
             Editor.NumBox.Text = jump.Typed
@@ -111,7 +111,7 @@ Public Class EtudeTests
     End Sub
 
     <Fact>
-    Public Sub E3_New_StartsAgainFromOneBlankCardAfterConfirming()
+    Public Sub New_StartsAgainFromOneBlankCardAfterConfirming()
         SaveAs("a", "b")
         Answer(Editor.新規作成NToolStripMenuItem, "No")
         Assert.Equal({"a", "b", ""}, Cards())
@@ -122,7 +122,7 @@ Public Class EtudeTests
     End Sub
 
     <Fact>
-    Public Sub E4_SaveAs_WritesACardSetAndRefusesOtherExtensions()
+    Public Sub SaveAs_WritesACardSetAndRefusesOtherExtensions()
         Type("q", "a")
         Dim file As String = Path.Combine(Folder, "mine.xml")
         Dim messages = Answer(Editor.名前をつけて保存VToolStripMenuItem, Path.Combine(Folder, "mine.txt"), "OK", file)
@@ -133,7 +133,7 @@ Public Class EtudeTests
     End Sub
 
     <Fact>
-    Public Sub E4_SaveAs_GivesASetThatTheStudyProgramOpens()
+    Public Sub SaveAs_GivesASetThatTheStudyProgramOpens()
         Dim file As String = SaveAs("犬", "猫")
         Dim study As FlashCardMobile2.MainForm = FlashCardMobile2.My.MyProject.Forms.MainForm
         Try
@@ -149,7 +149,7 @@ Public Class EtudeTests
     End Sub
 
     <Fact>
-    Public Sub E5_Save_WritesTheShownCardToTheSameFile()
+    Public Sub Save_WritesTheShownCardToTheSameFile()
         Dim file As String = SaveAs("a")
         Type("b", "changed")
         Editor.上書き保存SToolStripMenuItem.PerformClick()
@@ -157,7 +157,7 @@ Public Class EtudeTests
     End Sub
 
     <Fact>
-    Public Sub E6_Load_ShowsTheFirstCardOrRefusesAnotherFile()
+    Public Sub Load_ShowsTheFirstCardOrRefusesAnotherFile()
         Dim file As String = SaveAs("a", "b")
         Answer(Editor.新規作成NToolStripMenuItem, "Yes")
         Answer(Editor.読み込みLToolStripMenuItem, "Yes", file)
@@ -170,7 +170,7 @@ Public Class EtudeTests
     End Sub
 
     <Fact>
-    Public Sub E7_ImportText_AppendsOneCardALine()
+    Public Sub ImportText_AppendsOneCardALine()
         SaveAs("a")
         Dim text As String = Path.Combine(Folder, "cards.txt")
         System.IO.File.WriteAllText(text, "q1" & vbTab & "line\nnext" & vbLf & "only a question" & vbLf & vbTab & "tab first" & vbLf)
@@ -181,7 +181,7 @@ Public Class EtudeTests
     End Sub
 
     <Fact>
-    Public Sub E8_Exit_AsksFirstAndNoKeepsTheWindow()
+    Public Sub Exit_AsksFirstAndNoKeepsTheWindow()
         Dim messages As List(Of String)
         Using d As New Dialogs("No")
             Editor.終了XToolStripMenuItem.PerformClick()
@@ -194,7 +194,7 @@ Public Class EtudeTests
     End Sub
 
     <Fact>
-    Public Sub E9_Overview_WritesATableOfAllCardsAndOpensIt()
+    Public Sub Overview_WritesATableOfAllCardsAndOpensIt()
         Assert.Equal({"問題集ファイルを保存してから実行してください。"}, Answer(Editor.一覧表作成ToolStripMenuItem, "OK"))
         Type("a<b>", "x" & vbCrLf & "y & z")
         Editor.ForBtn.PerformClick()
@@ -209,7 +209,7 @@ Public Class EtudeTests
     End Sub
 
     <Fact>
-    Public Sub E10_ResetStatuses_SetsEveryCardToZero()
+    Public Sub ResetStatuses_SetsEveryCardToZero()
         Type("a", "", 5)
         Editor.ForBtn.PerformClick()
         Type("b", "", 9)
@@ -222,7 +222,7 @@ Public Class EtudeTests
     End Sub
 
     <Fact>
-    Public Sub E11_Font_IsTakenByBothBoxesAndKeptInTheSettings()
+    Public Sub Font_IsTakenByBothBoxesAndKeptInTheSettings()
         Editor.Qbox.Font = New Font(FontFamily.GenericMonospace, 11)
         Answer(Editor.フォントFToolStripMenuItem, "OK")
         Assert.Equal(FontFamily.GenericMonospace.Name, Editor.Abox.Font.Name)
@@ -230,7 +230,7 @@ Public Class EtudeTests
     End Sub
 
     <Fact>
-    Public Sub E12_DeleteCard_ShiftsTheLaterCardsButKeepsTheBlankEnd()
+    Public Sub DeleteCard_ShiftsTheLaterCardsButKeepsTheBlankEnd()
         SaveAs("a", "b", "c")
         Editor.CardShow(1)
         Answer(Editor.カード削除ToolStripMenuItem, "Yes")
@@ -242,7 +242,7 @@ Public Class EtudeTests
     End Sub
 
     <Fact>
-    Public Sub E13_Search_ListsEachHitInContextAndShowsTheChosenCard()
+    Public Sub Search_ListsEachHitInContextAndShowsTheChosenCard()
         SaveAs("the cat sat", "dog", "a cat and a cat")
         Dim rows As String() = Nothing
         Using d As New Dialogs()
@@ -275,13 +275,13 @@ Public Class EtudeTests
     End Sub
 
     <Fact>
-    Public Sub E14_Help_OpensTheManualInTheBrowser()
+    Public Sub Help_OpensTheManualInTheBrowser()
         Dim manual As String = Path.Combine(Path.GetDirectoryName(GetType(Form1).Assembly.Location), "txt", "manual.html")
         Assert.Contains(manual & " (title: 問題集メーカー 使い方)", BrowserGot(Editor.ヘルプToolStripMenuItem))
     End Sub
 
     <Fact>
-    Public Sub E15_About_ShowsTheNameAndVersion()
+    Public Sub About_ShowsTheNameAndVersion()
         Editor.バージョン情報ToolStripMenuItem.PerformClick()
         Dim about As AboutForm = Application.OpenForms.OfType(Of AboutForm)().Single()
         Assert.Equal("問題集メーカー", about.NameLbl.Text)
@@ -291,7 +291,7 @@ Public Class EtudeTests
     End Sub
 
     <Fact>
-    Public Sub E16_Layout_SplitsTheHeightBetweenTheBoxes()
+    Public Sub Layout_SplitsTheHeightBetweenTheBoxes()
         Editor.Size = New Size(600, 700)
         Assert.Equal(New Size(592, 300), Editor.Qbox.Size)
         Assert.Equal(New Rectangle(0, 325, 592, 300), Editor.Abox.Bounds)

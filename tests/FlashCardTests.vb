@@ -65,7 +65,7 @@ Public Class FlashCardTests
     End Sub
 
     <Fact>
-    Public Sub F1_Start_ShowsTheInstructionsWithTheTablesAndSettingsFromTheFiles()
+    Public Sub Start_ShowsTheInstructionsWithTheTablesAndSettingsFromTheFiles()
         Directory.CreateDirectory("Program Files/FlashCardMobile")
         File.WriteAllLines("Program Files/FlashCardMobile/statusname.txt", Enumerable.Range(0, 16).Select(Function(i) "S" & i))
         File.WriteAllLines("Program Files/FlashCardMobile/leapdays.txt", Enumerable.Range(0, 16).Select(Function(i) "7"))
@@ -86,7 +86,7 @@ Public Class FlashCardTests
     End Sub
 
     <Fact>
-    Public Sub F2_Load_KeepsTwentyCardsInTheTrialAndDropsAnEmptyLastCard()
+    Public Sub Load_KeepsTwentyCardsInTheTrialAndDropsAnEmptyLastCard()
         Dim f As MainForm = Main()
         Dim file As String = CardSet(Enumerable.Range(1, 25).Select(Function(i) Card("q" & i)).Concat({Card("")}).ToArray())
         Assert.Equal({"試用版につき20問に限定されます"}, Load(f, file))
@@ -98,7 +98,7 @@ Public Class FlashCardTests
     End Sub
 
     <Fact>
-    Public Sub F2_Load_RefusesAFileThatIsNotACardSet()
+    Public Sub Load_RefusesAFileThatIsNotACardSet()
         Dim f As MainForm = Main()
         Dim other As String = Path.Combine(Folder, "other.xml")
         File.WriteAllText(other, "<html/>")
@@ -107,7 +107,7 @@ Public Class FlashCardTests
     End Sub
 
     <Fact>
-    Public Sub F2_Load_AsksFirstWhenGradingIsUnsaved()
+    Public Sub Load_AsksFirstWhenGradingIsUnsaved()
         Dim f As MainForm = Study(Card("a"))
         f.MainBtn.PerformClick()
         f.MainBtn.PerformClick()
@@ -119,7 +119,7 @@ Public Class FlashCardTests
     End Sub
 
     <Fact>
-    Public Sub F3_Study_ShowsEachCardAndGradesIt()
+    Public Sub Study_ShowsEachCardAndGradesIt()
         Dim f As MainForm = Study(Card("a"), Card("b", 7), Card("c"))
         Assert.Equal("(1/3)", f.CounterLbl.Text)
         Assert.Equal("a", f.QBox.Text)
@@ -138,7 +138,7 @@ Public Class FlashCardTests
     End Sub
 
     <Fact>
-    Public Sub F3_Study_ActsOnceForAClickAndOnceForTheKeypad()
+    Public Sub Study_ActsOnceForAClickAndOnceForTheKeypad()
         Dim f As MainForm = Study(Card("a"), Card("b"), Card("c"))
         f.MainBtn.PerformClick()
         Dim p As Point = f.FwdBtn.PointToScreen(New Point(f.FwdBtn.Width \ 2, f.FwdBtn.Height \ 2))
@@ -155,7 +155,7 @@ Public Class FlashCardTests
     End Sub
 
     <Fact>
-    Public Sub F3_Study_GradesWithEachButton()
+    Public Sub Study_GradesWithEachButton()
         Dim f As MainForm = Study(Card("a"), Card("b", 2), Card("c", 9), Card("d", 15))
         For Each button As Button In {f.MainBtn, f.MainBtn, f.BackBtn, f.FwdBtn}
             f.MainBtn.PerformClick()
@@ -168,7 +168,7 @@ Public Class FlashCardTests
     End Sub
 
     <Fact>
-    Public Sub F3_Study_TakesTheChosenRange()
+    Public Sub Study_TakesTheChosenRange()
         Dim f As MainForm = Main()
         Load(f, CardSet(Card("new"), Card("weak", 1), Card("due", 5, -1), Card("later", 5, 3), Card("top", 15, -1)))
         f.MenuS3.PerformClick()
@@ -188,7 +188,7 @@ Public Class FlashCardTests
     End Sub
 
     <Fact>
-    Public Sub F3_Study_SortsShufflesCapsAndWraps()
+    Public Sub Study_SortsShufflesCapsAndWraps()
         Dim f As MainForm = Main()
         Load(f, CardSet("kdbfjaighlce".Select(Function(c) Card(c.ToString())).ToArray()))
         f.MenuAll.PerformClick()
@@ -206,7 +206,7 @@ Public Class FlashCardTests
     End Sub
 
     <Fact>
-    Public Sub F4_Move_GoesToTheFirstAndLastCard()
+    Public Sub Move_GoesToTheFirstAndLastCard()
         Dim f As MainForm = Study(Card("a"), Card("b"), Card("c"))
         f.MenuLast.PerformClick()
         Assert.Equal("(3/3)", f.CounterLbl.Text)
@@ -215,7 +215,7 @@ Public Class FlashCardTests
     End Sub
 
     <Fact>
-    Public Sub F5_Hide_DarkensTheChosenBoxUntilTheAnswer()
+    Public Sub Hide_DarkensTheChosenBoxUntilTheAnswer()
         Dim f As MainForm = Study(Card("a"), Card("b"))
         Assert.Equal({SystemColors.Window, SystemColors.WindowText}, {f.QBox.BackColor, f.ABox.BackColor})
         f.MenuHideQBox.PerformClick()
@@ -228,7 +228,7 @@ Public Class FlashCardTests
     End Sub
 
     <Fact>
-    Public Sub F6_Edit_WritesTheBoxesBackToTheCard()
+    Public Sub Edit_WritesTheBoxesBackToTheCard()
         Dim f As MainForm = Study(Card("a"), Card("b"))
         f.QBox.Text = "not written"
         f.FwdBtn.PerformClick()
@@ -242,7 +242,7 @@ Public Class FlashCardTests
     End Sub
 
     <Fact>
-    Public Sub F7_Save_WritesTheCardsAndTheSettings()
+    Public Sub Save_WritesTheCardsAndTheSettings()
         Dim f As MainForm = Study(Card("a"), Card("b", 4))
         Dim file As String = f.GetType().GetField("QCardFileName", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f)
         f.MainBtn.PerformClick()
@@ -260,7 +260,7 @@ Public Class FlashCardTests
     End Sub
 
     <Fact>
-    Public Sub F8_Settings_ApplyOnSaveAndNotOnCancel()
+    Public Sub Settings_ApplyOnSaveAndNotOnCancel()
         Dim f As MainForm = Study(Card("a"), Card("b"))
         For Each choice As Func(Of FontForm, MenuItem) In {Function(s As FontForm) s.CancelMenu, Function(s As FontForm) s.SaveMenu}
             Dim settings As New FontForm()
@@ -280,7 +280,7 @@ Public Class FlashCardTests
     End Sub
 
     <Fact>
-    Public Sub F9_Search_ListsMatchesKeepsHistoryAndStudiesThem()
+    Public Sub Search_ListsMatchesKeepsHistoryAndStudiesThem()
         Dim f As MainForm = Main()
         Load(f, CardSet(Card("cat"), Card("dog"), Card("cut")))
         Dim search As New FindForm()
@@ -309,7 +309,7 @@ Public Class FlashCardTests
     End Sub
 
     <Fact>
-    Public Sub F10_Version_ShowsTheTrialAndRefusesAWrongKey()
+    Public Sub Version_ShowsTheTrialAndRefusesAWrongKey()
         Dim f As MainForm = Main()
         Dim credit As New CreditForm()
         credit.Show()
@@ -324,7 +324,7 @@ Public Class FlashCardTests
     End Sub
 
     <Fact>
-    Public Sub F11_Exit_AsksFirstWhenGradingIsUnsaved()
+    Public Sub Exit_AsksFirstWhenGradingIsUnsaved()
         Dim f As MainForm = Study(Card("a"))
         f.MainBtn.PerformClick()
         f.BackBtn.PerformClick()
@@ -338,7 +338,7 @@ Public Class FlashCardTests
     End Sub
 
     <Fact>
-    Public Sub F12_Layout_FollowsTheWindowAndTheSplitter()
+    Public Sub Layout_FollowsTheWindowAndTheSplitter()
         Dim f As MainForm = Main()
         f.Size = New Size(302, 400)
         Assert.Equal({100, 100, 200}, {f.BackBtn.Width, f.MainBtn.Left, f.FwdBtn.Left})
