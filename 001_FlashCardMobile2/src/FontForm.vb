@@ -19,7 +19,7 @@ Public Class FontForm
         TestLbl.Font = newFont
     End Sub
 
-    Private Sub MenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SaveMenu.Click
+    Private Sub SaveMenu_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SaveMenu.Click
         Dim i As Integer
         Dim newFont As Font
 
@@ -36,7 +36,7 @@ Public Class FontForm
         Me.Close()
     End Sub
 
-    Private Sub MenuItem2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CancelMenu.Click
+    Private Sub CancelMenu_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CancelMenu.Click
         Me.Close()
     End Sub
 

@@ -691,13 +691,13 @@ Public Class MainForm
     End Sub
 
 
-    Private Sub MenuItem8_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuVersion.Click
+    Private Sub MenuVersion_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuVersion.Click
         Dim CreditF As New CreditForm
         CreditF.Owner = Me
         CreditF.Show()
     End Sub
 
-    Private Sub MenuItem7_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuFind.Click
+    Private Sub MenuFind_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuFind.Click
         Dim FindF As New FindForm
         FindF.Show()
     End Sub
